@@ -1,0 +1,43 @@
+Public Class ExportBMP
+
+    Private Sub CancelButtonX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButtonX.Click
+        ' Hides rather than closes, so the form instance is not disposed and can be shown again.
+        Me.Hide()
+    End Sub
+
+    Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+        Me.Hide()
+
+        If RadioButton1.Checked = True Then
+            Dim Saver As New SaveFileDialog
+            Dim x As String = "poo"
+            Saver.Title = "UnrealED dungeon maker - Export dungeon bitmap image..."
+            Saver.Filter = "Bitmap(*.bmp)|*.bmp"
+            Saver.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
+
+            Saver.ShowDialog()
+
+            ' A cancelled dialog leaves FileName empty, which the check below skips.
+            x = Saver.FileName
+
+            If x <> "poo" And x <> "" Then
+                Try
+                    ' Save(path) keeps the image's own format; the .bmp extension doesn't pick the
+                    ' encoder.
+                    Main.Viewport.Image.Save(x)
+                Catch ex As Exception
+                    MsgBox("Unable to save the image!" & vbCr & ex.Message)
+                End Try
+                Main.Focus()
+            End If
+        Else
+            Try
+                Clipboard.SetImage(Main.Viewport.Image)
+            Catch ex As Exception
+                MsgBox("Unable to save the image!" & vbCr & ex.Message)
+            End Try
+            Main.Focus()
+        End If
+    End Sub
+
+End Class

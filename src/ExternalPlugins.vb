@@ -1,0 +1,58 @@
+Public Class ExternalPlugins
+
+    Private Sub ExternalPlugins_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim tmp As String = ""
+        Pl_list.Items.Clear()
+        For Each foundFile As String In My.Computer.FileSystem.GetFiles(My.Application.Info.DirectoryPath)
+            tmp = My.Computer.FileSystem.GetFileInfo(foundFile).Name
+            ' The check is case-sensitive, so only names ending in lowercase ".exe" are listed.
+            If tmp.LastIndexOf(".") >= 0 AndAlso tmp.Substring(tmp.LastIndexOf("."), tmp.Length - tmp.LastIndexOf(".")) = ".exe" Then
+                'Dont display like its needed
+                If (tmp <> "UnrealED dungeon maker.exe") And (tmp <> "UnrealED dungeon maker.vshost.exe") Then
+                    Pl_list.Items.Add(Replace(tmp, ".exe", ""))
+                End If
+            End If
+        Next
+    End Sub
+
+    Private Sub Pl_list_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pl_list.TextChanged
+        'show exe icon
+        Try
+            ' A missing file or empty selection throws here, so a blank 32x32 image is shown
+            ' instead.
+            Pl_IconPreview.Image = New Bitmap(System.Drawing.Icon.ExtractAssociatedIcon(My.Application.Info.DirectoryPath & "\" & Pl_list.Text & ".exe").ToBitmap())
+        Catch ex As Exception
+            Pl_IconPreview.Image = New Bitmap(32, 32)
+        End Try
+
+        'Show info file
+        Try
+            Dim tmp As String = ""
+            If My.Computer.FileSystem.FileExists((My.Application.Info.DirectoryPath & "\" & Pl_list.Text & ".txt")) = True Then
+                tmp = System.IO.File.ReadAllText(My.Application.Info.DirectoryPath & "\" & Pl_list.Text & ".txt", System.Text.Encoding.Default)
+                ' The info file holds author and description split by "||"; without a separator
+                ' the second read throws and the catch clears both labels.
+                Pl_Author.Text = Split(tmp, "||").GetValue(0)
+                Pl_discription.Text = Split(tmp, "||").GetValue(1)
+            End If
+        Catch ex As Exception
+            Pl_Author.Text = ""
+            Pl_discription.Text = ""
+            MsgBox("Bad plugin information!", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        ' Both values must be set before Main closes, since the chosen file runs when the tool
+        ' closes.
+        Main.CheckForUpdatesInTheEndFN = Pl_list.Text & ".exe"
+        Main.CheckForToolsThatMustRunInTheEnd = True
+        Me.Close()
+        Main.Close()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' Hiding keeps the form instance and its list.
+        Me.Hide()
+    End Sub
+End Class
