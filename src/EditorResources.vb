@@ -80,6 +80,105 @@ Public Class EditorResources
         NewBit.FillPie(Brushes.Green, New Rectangle(0, -32, 32 * 2, 32 * 2), 90, 90)
         Return CreateCurve_URMapEditorBox
     End Function
+    Public Shared Function CreateHallToSmallWay_LRMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateHallToSmallWay_LRMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateHallToSmallWay_LRMapEditorBox)
+        ' The full-width hall fills the left half and narrows to the small way on the right.
+        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 0, 16, 32))
+        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(16, 8, 16, 16))
+        Return CreateHallToSmallWay_LRMapEditorBox
+    End Function
+    Public Shared Function CreateHallToSmallWay_RLMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateHallToSmallWay_RLMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateHallToSmallWay_RLMapEditorBox)
+        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(16, 0, 16, 32))
+        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 8, 16, 16))
+        Return CreateHallToSmallWay_RLMapEditorBox
+    End Function
+    Public Shared Function CreateHallToSmallWay_UDMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateHallToSmallWay_UDMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateHallToSmallWay_UDMapEditorBox)
+        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 0, 32, 16))
+        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(8, 16, 16, 16))
+        Return CreateHallToSmallWay_UDMapEditorBox
+    End Function
+    Public Shared Function CreateHallToSmallWay_DUMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateHallToSmallWay_DUMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateHallToSmallWay_DUMapEditorBox)
+        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 16, 32, 16))
+        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(8, 0, 16, 16))
+        Return CreateHallToSmallWay_DUMapEditorBox
+    End Function
+    Public Shared Function CreateCorner_DRMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCorner_DRMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateCorner_DRMapEditorBox)
+        ' Two 16-pixel arms meet in the middle of the tile and run out to the two named sides.
+        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 16, 24))
+        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 24, 16))
+        Return CreateCorner_DRMapEditorBox
+    End Function
+    Public Shared Function CreateCorner_DLMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCorner_DLMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateCorner_DLMapEditorBox)
+        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 16, 24))
+        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(0, 8, 24, 16))
+        Return CreateCorner_DLMapEditorBox
+    End Function
+    Public Shared Function CreateCorner_URMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCorner_URMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateCorner_URMapEditorBox)
+        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 0, 16, 24))
+        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 24, 16))
+        Return CreateCorner_URMapEditorBox
+    End Function
+    Public Shared Function CreateCorner_ULMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCorner_ULMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateCorner_ULMapEditorBox)
+        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 0, 16, 24))
+        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(0, 8, 24, 16))
+        Return CreateCorner_ULMapEditorBox
+    End Function
+    Public Shared Function CreateIntersection3_LURMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateIntersection3_LURMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateIntersection3_LURMapEditorBox)
+        ' A full band through the middle and one arm out to the third named side.
+        NewBit.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 32, 16))
+        NewBit.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 16))
+        Return CreateIntersection3_LURMapEditorBox
+    End Function
+    Public Shared Function CreateIntersection3_LDRMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateIntersection3_LDRMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateIntersection3_LDRMapEditorBox)
+        NewBit.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 32, 16))
+        NewBit.FillRectangle(Brushes.Violet, New RectangleF(8, 16, 16, 16))
+        Return CreateIntersection3_LDRMapEditorBox
+    End Function
+    Public Shared Function CreateIntersection3_ULDMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateIntersection3_ULDMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateIntersection3_ULDMapEditorBox)
+        NewBit.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 32))
+        NewBit.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 16, 16))
+        Return CreateIntersection3_ULDMapEditorBox
+    End Function
+    Public Shared Function CreateIntersection3_URDMapEditorBox() As Bitmap
+        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateIntersection3_URDMapEditorBox = New Bitmap(32, 32, NewBit)
+        NewBit = Graphics.FromImage(CreateIntersection3_URDMapEditorBox)
+        NewBit.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 32))
+        NewBit.FillRectangle(Brushes.Violet, New RectangleF(16, 8, 16, 16))
+        Return CreateIntersection3_URDMapEditorBox
+    End Function
     Public Shared Function MouseToViewportPos(ByVal MousePos As Point) As PointF
         ' Reads Control.MousePosition at call time, in Viewport client coordinates.
         MouseToViewportPos = Main.Viewport.PointToClient(Control.MousePosition)

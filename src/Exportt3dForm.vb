@@ -25,7 +25,7 @@ Public Class Exportt3dForm
         ' Cancelling the save dialog leaves FileName empty, so the export only runs when a file
         ' was picked.
         If File <> "poo" And File <> "" Then
-            Call Exportt3d.Exportt3d(File, CreatePathnotes_CheckBox.Checked)
+            Call Exportt3d.Export(File, CreatePathnotes_CheckBox.Checked)
         End If
         Me.Close()
         Main.Focus()

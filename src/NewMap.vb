@@ -8,7 +8,7 @@ Public Class NewMap
 
     Private Sub ClearButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearButton.Click
         If Radio_ClearEntireMap.Checked Then
-            Main.AllPoints.Clear()
+            Main._MAP_HALLWAYS.Clear()
             Main.AllAPoints.Clear()
             Main.MyMap_LayerSetting = 0
             Main.MyMap_Song = ""

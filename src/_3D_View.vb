@@ -39,6 +39,10 @@ Public Class _3D_View
         Call Draw3Dview()
     End Sub
 
+    Private Sub Viewport_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        m_PanStartPoint = New Point(e.X, e.Y)
+    End Sub
+
     Private Sub Viewport_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Viewport.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Middle Then
             ' AutoScrollPosition reads back negative offsets but is set with positive ones, so

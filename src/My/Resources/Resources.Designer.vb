@@ -117,6 +117,26 @@ Namespace My.Resources
         '''<summary>
         '''  Recherche une ressource localisée de type System.Drawing.Bitmap.
         '''</summary>
+        Friend ReadOnly Property ARROW1A() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("ARROW1A", resourceCulture)
+                Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Recherche une ressource localisée de type System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property ARROW1B() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("ARROW1B", resourceCulture)
+                Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Recherche une ressource localisée de type System.Drawing.Bitmap.
+        '''</summary>
         Friend ReadOnly Property Drive3() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Drive3", resourceCulture)
@@ -177,6 +197,16 @@ Namespace My.Resources
         '''<summary>
         '''  Recherche une ressource localisée de type System.Drawing.Bitmap.
         '''</summary>
+        Friend ReadOnly Property recycle4() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("recycle4", resourceCulture)
+                Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Recherche une ressource localisée de type System.Drawing.Bitmap.
+        '''</summary>
         Friend ReadOnly Property Sign() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Sign", resourceCulture)
@@ -190,6 +220,16 @@ Namespace My.Resources
         Friend ReadOnly Property tracker() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("tracker", resourceCulture)
+                Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Recherche une ressource localisée de type System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property UDC_main() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("UDC_main", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
             End Get
         End Property
