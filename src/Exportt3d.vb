@@ -48,8 +48,8 @@ Public Class Exportt3d
         ' Main.
         WaitBar.Owner = Main
         WaitBar.Show()
-        ' Disabled so the progress window takes no input; it only shows progress, and it is closed
-        ' from code on both paths.
+        ' Disabled so the progress window takes no input; it only shows progress, and it is enabled
+        ' again and closed from code on both paths, since a disabled form does not close.
         WaitBar.Enabled = False
         Try
             ' Main is disabled before the first DoEvents. DoEvents handles waiting window messages
@@ -302,12 +302,14 @@ Public Class Exportt3d
             ' End Map.
             AllTheText = AllTheText & "End Map" & vbCr
             System.IO.File.AppendAllText(Filepath, AllTheText)
-            ' The Catch below repeats these same three restores. Any new way out of this Try needs
-            ' them as well, or Main stays disabled and the next export skips Brush0.
+            ' The Catch below repeats these same restores. Any new way out of this Try needs them as
+            ' well, or Main stays disabled and the next export skips Brush0.
+            WaitBar.Enabled = True
             WaitBar.Close()
             Main.Enabled = True
             EditorResources.CompileStarted = False
         Catch ex As Exception
+            WaitBar.Enabled = True
             WaitBar.Close()
             Main.Enabled = True
             EditorResources.CompileStarted = False

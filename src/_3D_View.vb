@@ -63,8 +63,8 @@ Public Class _3D_View
         Pic_Ac_Memory_GHX.Clear(Color.Black)
 
         Dim Bitmap As Bitmap
-        ' One 32 x 32 scratch tile is reused for every rotated piece. RotateFlip changes it in
-        ' place, so each branch clears and redraws it before rotating.
+        ' A 32 x 32 scratch tile for the rotated pieces. RotateFlip changes it in place, so each
+        ' branch clears and redraws it before rotating.
         Dim Graphics As Graphics = Graphics.FromImage(New Bitmap(32, 32))
         Bitmap = New Bitmap(32, 32, Graphics)
         Graphics = Graphics.FromImage(Bitmap)
@@ -76,6 +76,10 @@ Public Class _3D_View
         Dim TemporaryInt As Integer = 0
 
         For Each Thingy As String In Main._MAP_HALLWAYS
+            ' Each piece is drawn on a new tile, and turned on a clone of it: libgdiplus leaves a
+            ' bitmap that has had a Graphics unflipped, and can free a rotated one twice.
+            Bitmap = New Bitmap(32, 32)
+            Graphics = Graphics.FromImage(Bitmap)
             Try
                 x = Split(Thingy, ":!:").GetValue(0)
                 y = Split(Thingy, ":!:").GetValue(1)
@@ -96,6 +100,7 @@ Public Class _3D_View
                 ' The narrow piece is 16 px wide, centred with 8 px on each side of the 32 px
                 ' tile. Rotate90 turns it horizontal.
                 Graphics.DrawImage(My.Resources._3D_SmallwayConnection, 8, 0, 16, 32)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Small Hallway V" Then
@@ -107,17 +112,20 @@ Public Class _3D_View
                 Graphics.DrawImage(My.Resources._3D_Curve, 0, 0, 32, 32)
                 ' Rotate180FlipX followed by FlipX is a plain 180 degree turn of the upper-left
                 ' curve.
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
                 Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Curve DL" Then
                 Graphics.Clear(Color.Black)
                 Graphics.DrawImage(My.Resources._3D_Curve, 0, 0, 32, 32)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Curve UR" Then
                 Graphics.Clear(Color.Black)
                 Graphics.DrawImage(My.Resources._3D_Curve, 0, 0, 32, 32)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Curve UL" Then
@@ -125,18 +133,21 @@ Public Class _3D_View
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "HallToSmallWay L->R" Then
                 Graphics.Clear(Color.Black)
                 Graphics.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.Rotate270FlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "HallToSmallWay R->L" Then
                 Graphics.Clear(Color.Black)
                 Graphics.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
                 ' Rotate270FlipX followed by FlipX is a plain 270 degree turn.
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.Rotate270FlipX)
                 Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "HallToSmallWay U->D" Then
                 Graphics.Clear(Color.Black)
                 Graphics.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "HallToSmallWay D->U" Then
@@ -148,17 +159,20 @@ Public Class _3D_View
                 ' The corner piece fills the top-left 24 x 24 px, and the flips below move it to
                 ' the other corners.
                 Graphics.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
                 Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Corner DL" Then
                 Graphics.Clear(Color.Black)
                 Graphics.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Corner UR" Then
                 Graphics.Clear(Color.Black)
                 Graphics.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Corner UL" Then
@@ -169,12 +183,14 @@ Public Class _3D_View
                 Graphics.Clear(Color.Black)
                 ' The three-way piece fills the right 24 px columns of the tile.
                 Graphics.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
                 Bitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Intersection3 L-D-R" Then
                 Graphics.Clear(Color.Black)
                 Graphics.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Intersection3 U-L-D" Then
@@ -184,6 +200,7 @@ Public Class _3D_View
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Intersection3 U-R-D" Then
                 Graphics.Clear(Color.Black)
                 Graphics.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
+                Bitmap = Bitmap.Clone()
                 Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
                 Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
             End If
