@@ -15,7 +15,10 @@ Public Class ExternalPlugins
         Next
     End Sub
 
-    Private Sub Pl_list_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pl_list.TextChanged
+    ''' <summary>
+    ''' The list's text changes only with its selection, and Mono raises no TextChanged for that.
+    ''' </summary>
+    Private Sub Pl_list_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pl_list.SelectedIndexChanged
         'show exe icon
         Try
             ' A missing file or empty selection throws here, so a blank 32x32 image is shown

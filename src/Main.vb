@@ -22,7 +22,7 @@ Public Class Main
     Public LoadedMapFileName As String = "new.<someone"
     Public LoadedMapFileFull As String = "new.<someone"
     Public GUI_Title As String = "UnrealED dungeon maker"
-    Public ServerLink As String = ""
+    Public ServerLink As String = My.Settings.ServerLink
     Public CheckForUpdatesInTheEndFN As String = ""
     Public CheckForToolsThatMustRunInTheEnd As Boolean = False
 
@@ -119,6 +119,60 @@ Public Class Main
         Viewport_MouseMove(sender, New MouseEventArgs(MouseButtons.None, 0, -1, -1, 0))
     End Sub
 
+    Private Sub NewMapMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewMapMenuItem.Click
+        NewMap.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Main stays disabled while the export dialog is up, and comes back however the dialog goes.
+    ''' </summary>
+    Private Sub ExportT3dMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportT3dMenuItem.Click
+        Me.Enabled = False
+        AddHandler Exportt3dForm.FormClosed, AddressOf Exportt3dForm_FormClosed
+        Exportt3dForm.Show(Me)
+    End Sub
+
+    Private Sub Exportt3dForm_FormClosed(ByVal sender As System.Object, ByVal e As FormClosedEventArgs)
+        Me.Enabled = True
+    End Sub
+
+    Private Sub ExportBMPMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportBMPMenuItem.Click
+        ExportBMP.Show(Me)
+    End Sub
+
+    Private Sub ExitMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub View3DMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles View3DMenuItem.Click
+        _3D_View.Show(Me)
+    End Sub
+
+    Private Sub LayerSettingsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LayerSettingsMenuItem.Click
+        LayerSetting.Show(Me)
+    End Sub
+
+    Private Sub ExternalPluginsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExternalPluginsMenuItem.Click
+        ExternalPlugins.Show(Me)
+    End Sub
+
+    Private Sub MapCollectionMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapCollectionMenuItem.Click
+        MapCollection.Show(Me)
+    End Sub
+
+    Private Sub ChatMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChatMenuItem.Click
+        Chat.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' A plugin chosen in ExternalPlugins runs once the editor has closed.
+    ''' </summary>
+    Private Sub Main_FormClosed(ByVal sender As System.Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If CheckForToolsThatMustRunInTheEnd Then
+            Process.Start(My.Application.Info.DirectoryPath & "\" & CheckForUpdatesInTheEndFN)
+        End If
+    End Sub
+
     ''' <summary>
     ''' Takes the frame skip that Preferences holds for the current map size: 20x20, 40x40 or 80x80.
     ''' </summary>
@@ -160,8 +214,6 @@ Public Class Main
         End If
         GHX.DrawImage(IMG_Cursor, Cell.X, Cell.Y)
         GHX.Dispose()
-        Dim OldFrame As Image = Viewport.Image
         Viewport.Image = Frame
-        If OldFrame IsNot Nothing Then OldFrame.Dispose()
     End Sub
 End Class

@@ -19,6 +19,36 @@ Public Module Editor
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' Answers the next save dialog with File, from inside its modal loop: types the name into its
+    ''' file name box and presses its Save button.
+    ''' </summary>
+    Public Sub AnswerSaveDialog(ByVal File As String)
+        Dim Answer As New Timer With {.Interval = 300}
+        AddHandler Answer.Tick, Sub()
+                                    For Each Dialog As Form In Application.OpenForms
+                                        Dim Controls As List(Of Control) = AllControls(Dialog)
+                                        Dim Save As Control = Controls.FirstOrDefault(Function(C) TypeOf C Is Button AndAlso C.Text = "Save")
+                                        If Save IsNot Nothing Then
+                                            Answer.Stop()
+                                            Controls.First(Function(C) C.GetType() Is GetType(ComboBox) AndAlso CType(C, ComboBox).DropDownStyle = ComboBoxStyle.DropDown).Text = File
+                                            CType(Save, Button).PerformClick()
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+        Answer.Start()
+    End Sub
+
+    Private Function AllControls(ByVal Parent As Control) As List(Of Control)
+        Dim Found As New List(Of Control)
+        For Each Child As Control In Parent.Controls
+            Found.Add(Child)
+            Found.AddRange(AllControls(Child))
+        Next
+        Return Found
+    End Function
+
     Public Sub Press(ByVal Form As Main, ByVal Button As MouseButtons, ByVal X As Integer, ByVal Y As Integer)
         PointAt(Form, X, Y)
         Form.Viewport_MouseMove(Form.Viewport, New MouseEventArgs(Button, 1, X, Y, 0))

@@ -8,6 +8,7 @@ Public Class ExportTests
         Dim File As String = Path.Combine(Path.GetTempPath(), "export-test.t3d")
         Exportt3d.Export(File, CreatePathNotes)
         Assert.True(Form.Enabled)
+        Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(F) TypeOf F Is WaitBar)
         Return IO.File.ReadAllText(File)
     End Function
 

@@ -42,6 +42,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/")> _
+        Public ReadOnly Property ServerLink() As String
+            Get
+                Return CType(Me("ServerLink"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
