@@ -8,7 +8,7 @@ Public Class EditorResources
         Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
         CreateSelectionMapEditorBox = New Bitmap(32, 32, NewBit)
         NewBit = Graphics.FromImage(CreateSelectionMapEditorBox)
-        Dim NewPen As New Pen(Color.WhiteSmoke, 3)
+        Dim NewPen As New Pen(Preferences.Pref_GridSelectionColor, 3)
         ' The 3-pixel pen is centred on the rectangle's edges, so part of each border falls
         ' outside the 32x32 bitmap.
         NewBit.DrawRectangle(NewPen, New Rectangle(0, 0, 32, 32))
@@ -212,7 +212,7 @@ Public Class EditorResources
         NewBit = Graphics.FromImage(GridBitmap)
         Dim X As Integer = 0
         Dim Y As Integer = 0
-        Dim GridPen As New Pen(Color.Black, 2)
+        Dim GridPen As New Pen(Preferences.Pref_GridForegroundColor, 2)
         Dim GRID_POS As Point
         ' Y counts columns here and X counts rows. Lines are drawn only on each cell's left and
         ' top edge, so the right and bottom map borders get none.

@@ -38,6 +38,12 @@ Partial Class Main
         Me.ExternalPluginsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MapCollectionMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ChatMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MapSizeSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.MapSize20MenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MapSize40MenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MapSize80MenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OptionsMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PreferencesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PiecesToolStrip = New System.Windows.Forms.ToolStrip()
         Me.GridIDButton = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
@@ -54,7 +60,7 @@ Partial Class Main
         '
         'MainMenuStrip1
         '
-        Me.MainMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.ViewMenu, Me.MapMenu, Me.ToolsMenu})
+        Me.MainMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.ViewMenu, Me.MapMenu, Me.ToolsMenu, Me.OptionsMenu})
         Me.MainMenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MainMenuStrip1.Name = "MainMenuStrip1"
         Me.MainMenuStrip1.Size = New System.Drawing.Size(784, 24)
@@ -103,7 +109,7 @@ Partial Class Main
         '
         'MapMenu
         '
-        Me.MapMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LayerSettingsMenuItem})
+        Me.MapMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LayerSettingsMenuItem, Me.MapSizeSeparator, Me.MapSize20MenuItem, Me.MapSize40MenuItem, Me.MapSize80MenuItem})
         Me.MapMenu.Name = "MapMenu"
         Me.MapMenu.Text = "&Map"
         '
@@ -132,6 +138,40 @@ Partial Class Main
         '
         Me.ChatMenuItem.Name = "ChatMenuItem"
         Me.ChatMenuItem.Text = "&Chat"
+        '
+        'MapSizeSeparator
+        '
+        Me.MapSizeSeparator.Name = "MapSizeSeparator"
+        '
+        'MapSize20MenuItem
+        '
+        Me.MapSize20MenuItem.Checked = True
+        Me.MapSize20MenuItem.Name = "MapSize20MenuItem"
+        Me.MapSize20MenuItem.Tag = "20"
+        Me.MapSize20MenuItem.Text = "20x20"
+        '
+        'MapSize40MenuItem
+        '
+        Me.MapSize40MenuItem.Name = "MapSize40MenuItem"
+        Me.MapSize40MenuItem.Tag = "40"
+        Me.MapSize40MenuItem.Text = "40x40"
+        '
+        'MapSize80MenuItem
+        '
+        Me.MapSize80MenuItem.Name = "MapSize80MenuItem"
+        Me.MapSize80MenuItem.Tag = "80"
+        Me.MapSize80MenuItem.Text = "80x80"
+        '
+        'OptionsMenu
+        '
+        Me.OptionsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PreferencesMenuItem})
+        Me.OptionsMenu.Name = "OptionsMenu"
+        Me.OptionsMenu.Text = "&Options"
+        '
+        'PreferencesMenuItem
+        '
+        Me.PreferencesMenuItem.Name = "PreferencesMenuItem"
+        Me.PreferencesMenuItem.Text = "&Preferences..."
         '
         'PiecesToolStrip
         '
@@ -231,6 +271,12 @@ Partial Class Main
     Friend WithEvents ExternalPluginsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MapCollectionMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ChatMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MapSizeSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MapSize20MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MapSize40MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MapSize80MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PreferencesMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PiecesToolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents GridIDButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator

@@ -63,9 +63,17 @@ Public Class Main
     ''' How many viewport moves are left out between two redraws; ChangeFrameSkip sets it.
     ''' </summary>
     Public FrameSkip As Integer = 0
+    Private MovesSinceRedraw As Integer = 0
 
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = GUI_Title
+        Preferences.Pref_GridBackgroundColor = Color.FromArgb(SavedPreference("gridbackgroundcolor", Preferences.Pref_GridBackgroundColor.ToArgb()))
+        Preferences.Pref_GridForegroundColor = Color.FromArgb(SavedPreference("gridforegroundcolor", Preferences.Pref_GridForegroundColor.ToArgb()))
+        Preferences.Pref_GridSelectionColor = Color.FromArgb(SavedPreference("gridselectioncolor", Preferences.Pref_GridSelectionColor.ToArgb()))
+        Preferences.Pref_FrameSkip20 = SavedPreference("frameskip20", Preferences.Pref_FrameSkip20)
+        Preferences.Pref_FrameSkip40 = SavedPreference("frameskip40", Preferences.Pref_FrameSkip40)
+        Preferences.Pref_FrameSkip80 = SavedPreference("frameskip80", Preferences.Pref_FrameSkip80)
+        ChangeFrameSkip()
         IMG_MapHallway = EditorResources.CreateHallwayMapEditorBox()
         IMG_MapIntersection = EditorResources.CreateIntersectionMapEditorBox()
         IMG_MapSmallHallway_H = EditorResources.CreateSmallHallway_HMapEditorBox()
@@ -105,6 +113,16 @@ Public Class Main
         IMG_Cursor = EditorResources.CreateSelectionMapEditorBox()
         Viewport_MouseMove(Me, New MouseEventArgs(MouseButtons.None, 0, -1, -1, 0))
     End Sub
+
+    ''' <summary>
+    ''' The whole number that Preferences' Save wrote to settings\pref_Name.cfg, or Current when
+    ''' there is no such file.
+    ''' </summary>
+    Private Function SavedPreference(ByVal Name As String, ByVal Current As Integer) As Integer
+        Dim File As String = My.Application.Info.DirectoryPath & "\settings\pref_" & Name & ".cfg"
+        If Not IO.File.Exists(File) Then Return Current
+        Return CInt(IO.File.ReadAllText(File, System.Text.Encoding.Default))
+    End Function
 
     Private Sub PieceButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         SelectedPiece = CType(sender, ToolStripButton).Tag
@@ -164,6 +182,22 @@ Public Class Main
         Chat.Show(Me)
     End Sub
 
+    Private Sub MapSizeMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapSize20MenuItem.Click, MapSize40MenuItem.Click, MapSize80MenuItem.Click
+        MapWidth = CInt(CType(sender, ToolStripMenuItem).Tag)
+        MapHeight = MapWidth
+        For Each Item As ToolStripMenuItem In {MapSize20MenuItem, MapSize40MenuItem, MapSize80MenuItem}
+            Item.Checked = (Item Is sender)
+        Next
+        IMG_Grid = EditorResources.DrawGrid(False)
+        IMG_GridWithID = EditorResources.DrawGrid(True)
+        ChangeFrameSkip()
+        Viewport_MouseMove(sender, New MouseEventArgs(MouseButtons.None, 0, -1, -1, 0))
+    End Sub
+
+    Private Sub PreferencesMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreferencesMenuItem.Click
+        Preferences.Show(Me)
+    End Sub
+
     ''' <summary>
     ''' A plugin chosen in ExternalPlugins runs once the editor has closed.
     ''' </summary>
@@ -189,8 +223,8 @@ Public Class Main
     ''' <summary>
     ''' Handles the viewport's mouse moves and presses. The left button puts the chosen piece on the
     ''' cell under the pointer, replacing a piece already there, and the right button removes the
-    ''' piece there. Then the view is drawn again: background, pieces, grid and cursor. A call with
-    ''' no button only redraws.
+    ''' piece there. Then the view is drawn again, on every (FrameSkip + 1)-th move: background,
+    ''' pieces, grid and cursor. A call with no button at (-1, -1) only redraws, and always.
     ''' </summary>
     Public Sub Viewport_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Viewport.MouseMove, Viewport.MouseDown
         Dim Cell As PointF = EditorResources.MouseToViewportPos(e.Location)
@@ -202,6 +236,12 @@ Public Class Main
                 _MAP_HALLWAYS.Add(CellKey & SelectedPiece)
             End If
         End If
+
+        If e.X <> -1 Or e.Y <> -1 Then
+            MovesSinceRedraw += 1
+            If MovesSinceRedraw <= FrameSkip Then Exit Sub
+        End If
+        MovesSinceRedraw = 0
 
         Dim Frame As New Bitmap(MapWidth * 32, MapHeight * 32)
         Dim GHX As Graphics = Graphics.FromImage(Frame)
