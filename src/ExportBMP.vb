@@ -22,9 +22,9 @@ Public Class ExportBMP
 
             If x <> "poo" And x <> "" Then
                 Try
-                    ' Save(path) keeps the image's own format; the .bmp extension doesn't pick the
-                    ' encoder.
-                    Main.Viewport.Image.Save(x)
+                    ' The format is named: Save(path) alone would pick PNG for an image drawn in
+                    ' memory, whatever the extension.
+                    Main.Viewport.Image.Save(x, Imaging.ImageFormat.Bmp)
                 Catch ex As Exception
                     MsgBox("Unable to save the image!" & vbCr & ex.Message)
                 End Try

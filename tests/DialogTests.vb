@@ -62,6 +62,7 @@ Public Class DialogTests
         Assert.False(Forms.Forms.ExportBMP.Visible)
         Using Saved As New Bitmap(File)
             Assert.Equal(Form.Viewport.Image.Size, Saved.Size)
+            Assert.Equal(Imaging.ImageFormat.Bmp, Saved.RawFormat)
         End Using
     End Sub
 
