@@ -24,9 +24,11 @@ Public Class _3D_View
     Private Sub _3D_View_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The canvas holds one 32 px tile per map cell, e.g. 25 x 19 cells give 800 x 608 px. A
         ' zero width or height makes the Bitmap constructor throw.
+        Pic_Ac_Memory_BMP.Dispose()
         Pic_Ac_Memory_BMP = New Bitmap(Main.MapWidth * 32, Main.MapHeight * 32, Pic_Ac_Memory_GHX)
         ' The Graphics must be recreated for the new bitmap, or later drawing would still go to
         ' the old one. The old Graphics is used above only to size the new bitmap's resolution.
+        Pic_Ac_Memory_GHX.Dispose()
         Pic_Ac_Memory_GHX = Graphics.FromImage(Pic_Ac_Memory_BMP)
         ' A 1 x 1 placeholder keeps the viewport empty until the finished canvas is assigned at
         ' the end.
@@ -84,13 +86,18 @@ Public Class _3D_View
                 x = Split(Thingy, ":!:").GetValue(0)
                 y = Split(Thingy, ":!:").GetValue(1)
             Catch ex As Exception
-                ' An empty entry stops the whole preview and empties the map's hallway list.
+                ' An empty entry stops the drawing and empties the map's hallway list, and the
+                ' preview shows what was drawn before it. Any other entry whose x or y is not a
+                ' number is skipped.
                 If Thingy = "" Then
                     MsgBox("VERY bad map! Sorry but I cannot recover it from here :(", MsgBoxStyle.Critical)
                     Main._MAP_HALLWAYS.Clear()
-                    Exit Sub
+                    Exit For
                 End If
+                Continue For
             End Try
+            ' An entry without a type is skipped too.
+            If Split(Thingy, ":!:").Length < 3 Then Continue For
             If Split(Thingy, ":!:").GetValue(2).ToString = "Hallway" Then
                 Pic_Ac_Memory_GHX.DrawImage(My.Resources._3D_Hallway, x, y, 32, 32)
             ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Intersection" Then

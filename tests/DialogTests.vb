@@ -86,7 +86,7 @@ Public Class DialogTests
     Public Sub The3DViewDrawsEachPieceOnItsCell()
         Dim Form As Main = Editor.Shown()
         Form._MAP_HALLWAYS.Clear()
-        Form._MAP_HALLWAYS.AddRange({"0:!:0:!:Hallway", "32:!:0:!:Small Hallway V", "64:!:0:!:Small Hallway H", "96:!:0:!:Corner DR"})
+        Form._MAP_HALLWAYS.AddRange({"0:!:0:!:Hallway", "32:!:0:!:Small Hallway V", "64:!:0:!:Small Hallway H", "96:!:0:!:Corner DR", "x:!:0:!:Hallway", "0:!:32"})
         Form.View3DMenuItem.PerformClick()
         Dim View As Bitmap = CType(Forms.Forms._3D_View.Viewport.Image, Bitmap)
         Forms.Forms._3D_View.Close()
@@ -96,7 +96,8 @@ Public Class DialogTests
         ' The small hallways are 16 pixels wide, across or along their cell.
         Assert.Equal({Color.Black.ToArgb(), Piece, Color.Black.ToArgb()}, {View.GetPixel(34, 16).ToArgb(), View.GetPixel(48, 16).ToArgb(), View.GetPixel(80, 2).ToArgb()})
         Assert.Equal(Piece, View.GetPixel(80, 16).ToArgb())
-        ' The corner piece is turned into the bottom-right of its cell.
+        ' The corner piece is turned into the bottom-right of its cell, and the entries after it
+        ' that cannot be read draw nothing there.
         Assert.Equal({Color.Black.ToArgb(), Piece}, {View.GetPixel(98, 2).ToArgb(), View.GetPixel(126, 30).ToArgb()})
         Form._MAP_HALLWAYS.Clear()
     End Sub
