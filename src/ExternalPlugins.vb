@@ -20,13 +20,17 @@ Public Class ExternalPlugins
     ''' </summary>
     Private Sub Pl_list_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pl_list.SelectedIndexChanged
         'show exe icon
+        Dim OldIcon As Image = Pl_IconPreview.Image
         Try
             ' A missing file or empty selection throws here, so a blank 32x32 image is shown
             ' instead.
-            Pl_IconPreview.Image = New Bitmap(System.Drawing.Icon.ExtractAssociatedIcon(My.Application.Info.DirectoryPath & "\" & Pl_list.Text & ".exe").ToBitmap())
+            Using PluginIcon As Icon = System.Drawing.Icon.ExtractAssociatedIcon(My.Application.Info.DirectoryPath & "\" & Pl_list.Text & ".exe"), IconBitmap As Bitmap = PluginIcon.ToBitmap()
+                Pl_IconPreview.Image = New Bitmap(IconBitmap)
+            End Using
         Catch ex As Exception
             Pl_IconPreview.Image = New Bitmap(32, 32)
         End Try
+        If OldIcon IsNot Nothing Then OldIcon.Dispose()
 
         'Show info file
         Try
@@ -37,6 +41,9 @@ Public Class ExternalPlugins
                 ' the second read throws and the catch clears both labels.
                 Pl_Author.Text = Split(tmp, "||").GetValue(0)
                 Pl_discription.Text = Split(tmp, "||").GetValue(1)
+            Else
+                Pl_Author.Text = ""
+                Pl_discription.Text = ""
             End If
         Catch ex As Exception
             Pl_Author.Text = ""

@@ -120,6 +120,7 @@ Public Class DialogTests
         Dim Folder As String = Forms.Application.Info.DirectoryPath
         File.WriteAllText(Path.Combine(Folder, "TestPlugin.exe"), "")
         File.WriteAllText(Path.Combine(Folder, "TestPlugin.txt"), "Sam Example||Draws more rooms")
+        File.WriteAllText(Path.Combine(Folder, "OtherPlugin.exe"), "")
         Try
             Dim Form As Main = Editor.Shown()
             Form.ExternalPluginsMenuItem.PerformClick()
@@ -130,11 +131,15 @@ Public Class DialogTests
             Assert.Equal({"Sam Example", "Draws more rooms"}, {Plugins.Pl_Author.Text, Plugins.Pl_discription.Text})
             ' An .exe with no icon in it shows a blank picture.
             Assert.Equal(New Size(32, 32), Plugins.Pl_IconPreview.Image.Size)
+            ' A plugin with no information file shows none, not the last one's.
+            Plugins.Pl_list.SelectedItem = "OtherPlugin"
+            Assert.Equal({"", ""}, {Plugins.Pl_Author.Text, Plugins.Pl_discription.Text})
             Plugins.Button1.PerformClick()
             Assert.False(Plugins.Visible)
         Finally
             File.Delete(Path.Combine(Folder, "TestPlugin.exe"))
             File.Delete(Path.Combine(Folder, "TestPlugin.txt"))
+            File.Delete(Path.Combine(Folder, "OtherPlugin.exe"))
         End Try
     End Sub
 End Class
