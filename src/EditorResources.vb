@@ -184,13 +184,12 @@ Public Class EditorResources
         MouseToViewportPos = Main.Viewport.PointToClient(Control.MousePosition)
         MouseToViewportPos.X = MouseToViewportPos.X / 32
         MouseToViewportPos.Y = MouseToViewportPos.Y / 32
-        ' Subtracting 0.5 before Math.Round picks the containing cell. Client (70, 40) gives
-        ' 2.1875 and 1.25, so cell (2, 1). On an exact grid line, Math.Round's half-to-even rule
-        ' decides: pixel 32 gives cell 0 and pixel 64 gives cell 2.
-        Main.InfoLabel1MousePos.Text = "GridX: " & Math.Round(MouseToViewportPos.X - 0.5).ToString & "  GridY: " & Math.Round(MouseToViewportPos.Y - 0.5).ToString & " | "
+        ' Math.Floor picks the containing cell. Client (70, 40) gives 2.1875 and 1.25, so cell
+        ' (2, 1). A cell's first pixel belongs to it: pixel 32 gives cell 1 and pixel 64 cell 2.
+        Main.InfoLabel1MousePos.Text = "GridX: " & Math.Floor(MouseToViewportPos.X).ToString & "  GridY: " & Math.Floor(MouseToViewportPos.Y).ToString & " | "
         ' Cell (2, 1) becomes pixel (64, 32), the cell's top-left corner.
-        MouseToViewportPos.X = Math.Round(MouseToViewportPos.X - 0.5) * 32
-        MouseToViewportPos.Y = Math.Round(MouseToViewportPos.Y - 0.5) * 32
+        MouseToViewportPos.X = Math.Floor(MouseToViewportPos.X) * 32
+        MouseToViewportPos.Y = Math.Floor(MouseToViewportPos.Y) * 32
         With Main.InfoLabel1MousePos
             .Text &= "X: " & MouseToViewportPos.X.ToString & "->" & (MouseToViewportPos.X + 32).ToString & "  Y: " & MouseToViewportPos.Y.ToString & "->" & (MouseToViewportPos.Y + 32).ToString
         End With
@@ -207,8 +206,11 @@ Public Class EditorResources
     ''' </summary>
     Public Shared Function DrawGrid(ByVal DrawID As Boolean)
         Dim GridBitmap As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(Main.MapWidth * 32, Main.MapHeight * 32))
+        Dim Scratch As New Bitmap(Main.MapWidth * 32, Main.MapHeight * 32)
+        Dim NewBit As Graphics = Graphics.FromImage(Scratch)
         GridBitmap = New Bitmap(Main.MapWidth * 32, Main.MapHeight * 32, NewBit)
+        NewBit.Dispose()
+        Scratch.Dispose()
         NewBit = Graphics.FromImage(GridBitmap)
         Dim X As Integer = 0
         Dim Y As Integer = 0
@@ -230,21 +232,27 @@ Public Class EditorResources
             X = 0
             Y = 0
             GRID_POS = New Point(0, 0)
+            Dim SmallFont As New Font("Arial", 6, FontStyle.Regular)
+            Dim IDFont As New Font("Arial", 8, FontStyle.Regular)
             While X < Main.MapWidth
                 While Y < Main.MapHeight
                     ' Three-digit indexes get the smaller font so the label fits inside 32 pixels.
                     If X > 99 Or Y > 99 Then
                         ' The label reads row:column.
-                        NewBit.DrawString("" & Y.ToString & ":" & X.ToString, New Font("Arial", 6, FontStyle.Regular), Brushes.Blue, X * 32, Y * 32)
+                        NewBit.DrawString("" & Y.ToString & ":" & X.ToString, SmallFont, Brushes.Blue, X * 32, Y * 32)
                     Else
-                        NewBit.DrawString("" & Y.ToString & ":" & X.ToString, New Font("Arial", 8, FontStyle.Regular), Brushes.Blue, X * 32, Y * 32)
+                        NewBit.DrawString("" & Y.ToString & ":" & X.ToString, IDFont, Brushes.Blue, X * 32, Y * 32)
                     End If
                     Y += 1
                 End While
                 Y = 0
                 X += 1
             End While
+            SmallFont.Dispose()
+            IDFont.Dispose()
         End If
+        GridPen.Dispose()
+        NewBit.Dispose()
         Return GridBitmap
     End Function
     Public Shared Function CreateGridNRicon() As Bitmap
@@ -268,12 +276,14 @@ Public Class EditorResources
 
             Catch ex As Exception
                 ' An empty entry clears the whole list. Leaving at once stops the loop from going
-                ' on over the list it has just cleared.
+                ' on over the list it has just cleared. Any other entry whose X or Y is not a
+                ' number is skipped.
                 If M = "" Then
                     MsgBox("VERY bad map! Sorry but I cannot recover it from here :(", MsgBoxStyle.Critical)
                     Main._MAP_HALLWAYS.Clear()
                     Exit Sub
                 End If
+                Continue For
             End Try
 
             Try
