@@ -290,9 +290,11 @@ Public Class Exportt3d
                     CubeNumber = CubeNumber + 1
                 Else
                     ' An unknown type only produces a warning, shown once for each such entry, and
-                    ' the loop goes on. No brush and no node is written for it. CubeNumber still
-                    ' advances, leaving that brush number unused, while NodeNumber does not.
+                    ' the loop goes on. No brush and no node is written for it, but a pending
+                    ' Brush0 is. CubeNumber still advances, leaving that brush number unused, while
+                    ' NodeNumber does not.
                     MsgBox("Sorry, but this map is somehow invalid.. Don't expect it to work.." & vbCr & "What the heck is a/an " & Split(Item, ":!:").GetValue(2).ToString & vbCr & "?!", MsgBoxStyle.Exclamation)
+                    System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 End If
