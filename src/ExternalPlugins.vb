@@ -53,8 +53,9 @@ Public Class ExternalPlugins
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' Both values must be set before Main closes, since the chosen file runs when the tool
-        ' closes.
+        ' Nothing is run, and the editor stays open, until a plugin is chosen. Both values must
+        ' be set before Main closes, since the chosen file runs when the tool closes.
+        If Pl_list.Text = "" Then Exit Sub
         Main.CheckForUpdatesInTheEndFN = Pl_list.Text & ".exe"
         Main.CheckForToolsThatMustRunInTheEnd = True
         Me.Close()

@@ -125,6 +125,9 @@ Public Class DialogTests
             Dim Form As Main = Editor.Shown()
             Form.ExternalPluginsMenuItem.PerformClick()
             Dim Plugins As ExternalPlugins = Forms.Forms.ExternalPlugins
+            ' With no plugin chosen yet, "Run plugin" leaves the editor open.
+            Plugins.Button2.PerformClick()
+            Assert.True(Form.Visible And Plugins.Visible)
             Assert.Contains("TestPlugin", Plugins.Pl_list.Items.Cast(Of String)())
             Assert.DoesNotContain("UnrealED dungeon maker", Plugins.Pl_list.Items.Cast(Of String)())
             Plugins.Pl_list.SelectedItem = "TestPlugin"
