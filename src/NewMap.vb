@@ -10,7 +10,7 @@ Public Class NewMap
         If Radio_ClearEntireMap.Checked Then
             Main._MAP_HALLWAYS.Clear()
             Main.AllAPoints.Clear()
-            Main.MyMap_LayerSetting = 0
+            Main.MyMap_LayerSetting = Main.LayerSettings.One
             Main.MyMap_Song = ""
             Main.LoadedMapFileName = "new.<someone"
             Main.LoadedMapFileFull = "new.<someone"
@@ -18,7 +18,7 @@ Public Class NewMap
         ElseIf Radio_ClearAllActors.Checked Then
             Main.AllAPoints.Clear()
         ElseIf Radio_ClearMapSettings.Checked Then
-            Main.MyMap_LayerSetting = 0
+            Main.MyMap_LayerSetting = Main.LayerSettings.One
             Main.MyMap_Song = ""
         Else
             MsgBox("L O L, Hacker contact someone@mail.example and join me instead lol", vbExclamation)
