@@ -1,15 +1,15 @@
 Public Class ExternalPlugins
 
     Private Sub ExternalPlugins_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim tmp As String = ""
+        Dim FileName As String = ""
         Pl_list.Items.Clear()
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(My.Application.Info.DirectoryPath)
-            tmp = My.Computer.FileSystem.GetFileInfo(foundFile).Name
+            FileName = My.Computer.FileSystem.GetFileInfo(foundFile).Name
             ' The check is case-sensitive, so only names ending in lowercase ".exe" are listed.
-            If tmp.LastIndexOf(".") >= 0 AndAlso tmp.Substring(tmp.LastIndexOf("."), tmp.Length - tmp.LastIndexOf(".")) = ".exe" Then
+            If FileName.LastIndexOf(".") >= 0 AndAlso FileName.Substring(FileName.LastIndexOf("."), FileName.Length - FileName.LastIndexOf(".")) = ".exe" Then
                 'Dont display like its needed
-                If (tmp <> "UnrealED dungeon maker.exe") And (tmp <> "UnrealED dungeon maker.vshost.exe") Then
-                    Pl_list.Items.Add(Replace(tmp, ".exe", ""))
+                If (FileName <> "UnrealED dungeon maker.exe") And (FileName <> "UnrealED dungeon maker.vshost.exe") Then
+                    Pl_list.Items.Add(Replace(FileName, ".exe", ""))
                 End If
             End If
         Next
@@ -18,7 +18,7 @@ Public Class ExternalPlugins
     ''' <summary>
     ''' The list's text changes only with its selection, and Mono raises no TextChanged for that.
     ''' </summary>
-    Private Sub Pl_list_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pl_list.SelectedIndexChanged
+    Private Sub Pl_list_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pl_list.SelectedIndexChanged
         'show exe icon
         Dim OldIcon As Image = Pl_IconPreview.Image
         Try
@@ -34,13 +34,13 @@ Public Class ExternalPlugins
 
         'Show info file
         Try
-            Dim tmp As String = ""
+            Dim InfoText As String = ""
             If My.Computer.FileSystem.FileExists((My.Application.Info.DirectoryPath & "\" & Pl_list.Text & ".txt")) = True Then
-                tmp = System.IO.File.ReadAllText(My.Application.Info.DirectoryPath & "\" & Pl_list.Text & ".txt", System.Text.Encoding.Default)
+                InfoText = System.IO.File.ReadAllText(My.Application.Info.DirectoryPath & "\" & Pl_list.Text & ".txt", System.Text.Encoding.Default)
                 ' The info file holds author and description split by "||"; without a separator
                 ' the second read throws and the catch clears both labels.
-                Pl_Author.Text = Split(tmp, "||").GetValue(0)
-                Pl_discription.Text = Split(tmp, "||").GetValue(1)
+                Pl_Author.Text = Split(InfoText, "||").GetValue(0)
+                Pl_discription.Text = Split(InfoText, "||").GetValue(1)
             Else
                 Pl_Author.Text = ""
                 Pl_discription.Text = ""
