@@ -11,11 +11,11 @@ Public Class Exportt3d
     ''' <summary>
     ''' Writes the whole map to Filepath in this order: header, Brush0 when needed, then one brush
     ''' per entry of Main._MAP_HALLWAYS (two for an Intersection). Each brush is followed by a
-    ''' PathNode when CreatePathNotes is True, and End Map closes the file. Brush and Model names
+    ''' PathNode when CreatePathNodes is True, and End Map closes the file. Brush and Model names
     ''' come from CubeNumber and node names from NodeNumber, and both sets must stay unique within
     ''' the file. The export runs on the UI thread while the progress window is shown.
     ''' </summary>
-    Public Shared Sub Export(Filepath As String, CreatePathNotes As Boolean)
+    Public Shared Sub Export(Filepath As String, CreatePathNodes As Boolean)
         ' AllTheText is Shared and keeps its value between calls, so it is cleared before the
         ' header is built.
         AllTheText = ""
@@ -120,8 +120,8 @@ Public Class Exportt3d
                     AddACube(CubeNumber, X / 32 * 256, Y / 32 * 256)
                     ' The node gets the same rounded position as the brush, so it sits at the
                     ' centre of the piece whatever the piece's shape or yaw.
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
-                    ' NodeNumber advances for every recognised piece even when CreatePathNotes is
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
+                    ' NodeNumber advances for every recognised piece even when CreatePathNodes is
                     ' False. The names used are therefore PathNode0, PathNode1 and so on, in piece
                     ' order.
                     NodeNumber = NodeNumber + 1
@@ -135,7 +135,7 @@ Public Class Exportt3d
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Intersection" Then
                     AddAnIntersection(CubeNumber, X / 32 * 256, Y / 32 * 256)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
@@ -156,14 +156,14 @@ Public Class Exportt3d
                     ' directions of a small hallway are separate subs instead of one sub with a
                     ' yaw.
                     AddASmallHallway_H(CubeNumber, X / 32 * 256, Y / 32 * 256)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Small Hallway V" Then
                     AddASmallHallway_V(CubeNumber, X / 32 * 256, Y / 32 * 256)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
@@ -173,28 +173,28 @@ Public Class Exportt3d
                     ' Labels at opposite corners (DR and UL, UR and DL) differ by 32768. The brush
                     ' shape never changes; only the Yaw written on the actor does.
                     AddACurve(CubeNumber, X / 32 * 256, Y / 32 * 256, 32768)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Curve DL" Then
                     AddACurve(CubeNumber, X / 32 * 256, Y / 32 * 256, 49152)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Curve UR" Then
                     AddACurve(CubeNumber, X / 32 * 256, Y / 32 * 256, 16384)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Curve UL" Then
                     AddACurve(CubeNumber, X / 32 * 256, Y / 32 * 256, 0)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
@@ -203,28 +203,28 @@ Public Class Exportt3d
                     ' HallToSmallWay yaw values: L->R 0, U->D 16384, R->L 32768, D->U 49152. The
                     ' two labels of the same axis differ by 32768.
                     AddAHallToSmallWay(CubeNumber, X / 32 * 256, Y / 32 * 256, 0)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "HallToSmallWay R->L" Then
                     AddAHallToSmallWay(CubeNumber, X / 32 * 256, Y / 32 * 256, 32768)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "HallToSmallWay U->D" Then
                     AddAHallToSmallWay(CubeNumber, X / 32 * 256, Y / 32 * 256, 16384)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "HallToSmallWay D->U" Then
                     AddAHallToSmallWay(CubeNumber, X / 32 * 256, Y / 32 * 256, 49152)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
@@ -233,28 +233,28 @@ Public Class Exportt3d
                     ' Corner labels map to yaw as UR 0, DR 16384, DL 32768, UL 49152. This pairing
                     ' is not the same as the curve labels', so one table cannot serve both.
                     AddACorner(CubeNumber, X / 32 * 256, Y / 32 * 256, 16384)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Corner DL" Then
                     AddACorner(CubeNumber, X / 32 * 256, Y / 32 * 256, 32768)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Corner UR" Then
                     AddACorner(CubeNumber, X / 32 * 256, Y / 32 * 256, 0)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Corner UL" Then
                     AddACorner(CubeNumber, X / 32 * 256, Y / 32 * 256, 49152)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
@@ -262,28 +262,28 @@ Public Class Exportt3d
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Intersection3 L-D-R" Then
                     ' Intersection3 yaw values: L-D-R 0, U-R-D 16384, L-U-R 32768, U-L-D 49152.
                     AddAnIntersection3(CubeNumber, X / 32 * 256, Y / 32 * 256, 0)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Intersection3 L-U-R" Then
                     AddAnIntersection3(CubeNumber, X / 32 * 256, Y / 32 * 256, 32768)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Intersection3 U-L-D" Then
                     AddAnIntersection3(CubeNumber, X / 32 * 256, Y / 32 * 256, 49152)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""
                     CubeNumber = CubeNumber + 1
                 ElseIf Split(Item, ":!:").GetValue(2).ToString = "Intersection3 U-R-D" Then
                     AddAnIntersection3(CubeNumber, X / 32 * 256, Y / 32 * 256, 16384)
-                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNotes)
+                    AddPathNode(NodeNumber, X / 32 * 256, Y / 32 * 256, CreatePathNodes)
                     NodeNumber = NodeNumber + 1
                     System.IO.File.AppendAllText(Filepath, AllTheText)
                     AllTheText = ""

@@ -26,8 +26,8 @@ Partial Class Exportt3dForm
         Me.Cancel_Button = New System.Windows.Forms.Button
         Me.Export_Button = New System.Windows.Forms.Button
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
-        Me.CreatePathnotes_CheckBox = New System.Windows.Forms.CheckBox
-        Me.HelpOnPathNotes_Button = New System.Windows.Forms.Button
+        Me.CreatePathNodes_CheckBox = New System.Windows.Forms.CheckBox
+        Me.HelpOnPathNodes_Button = New System.Windows.Forms.Button
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -51,8 +51,8 @@ Partial Class Exportt3dForm
         '
         'GroupBox1
         '
-        Me.GroupBox1.Controls.Add(Me.HelpOnPathNotes_Button)
-        Me.GroupBox1.Controls.Add(Me.CreatePathnotes_CheckBox)
+        Me.GroupBox1.Controls.Add(Me.HelpOnPathNodes_Button)
+        Me.GroupBox1.Controls.Add(Me.CreatePathNodes_CheckBox)
         Me.GroupBox1.Location = New System.Drawing.Point(12, 12)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(204, 47)
@@ -60,24 +60,24 @@ Partial Class Exportt3dForm
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "Automated actor placement"
         '
-        'CreatePathnotes_CheckBox
+        'CreatePathNodes_CheckBox
         '
-        Me.CreatePathnotes_CheckBox.AutoSize = True
-        Me.CreatePathnotes_CheckBox.Location = New System.Drawing.Point(6, 19)
-        Me.CreatePathnotes_CheckBox.Name = "CreatePathnotes_CheckBox"
-        Me.CreatePathnotes_CheckBox.Size = New System.Drawing.Size(110, 17)
-        Me.CreatePathnotes_CheckBox.TabIndex = 3
-        Me.CreatePathnotes_CheckBox.Text = "Create pathnodes"
-        Me.CreatePathnotes_CheckBox.UseVisualStyleBackColor = True
+        Me.CreatePathNodes_CheckBox.AutoSize = True
+        Me.CreatePathNodes_CheckBox.Location = New System.Drawing.Point(6, 19)
+        Me.CreatePathNodes_CheckBox.Name = "CreatePathNodes_CheckBox"
+        Me.CreatePathNodes_CheckBox.Size = New System.Drawing.Size(110, 17)
+        Me.CreatePathNodes_CheckBox.TabIndex = 3
+        Me.CreatePathNodes_CheckBox.Text = "Create pathnodes"
+        Me.CreatePathNodes_CheckBox.UseVisualStyleBackColor = True
         '
-        'HelpOnPathNotes_Button
+        'HelpOnPathNodes_Button
         '
-        Me.HelpOnPathNotes_Button.Location = New System.Drawing.Point(169, 14)
-        Me.HelpOnPathNotes_Button.Name = "HelpOnPathNotes_Button"
-        Me.HelpOnPathNotes_Button.Size = New System.Drawing.Size(29, 24)
-        Me.HelpOnPathNotes_Button.TabIndex = 4
-        Me.HelpOnPathNotes_Button.Text = "?"
-        Me.HelpOnPathNotes_Button.UseVisualStyleBackColor = True
+        Me.HelpOnPathNodes_Button.Location = New System.Drawing.Point(169, 14)
+        Me.HelpOnPathNodes_Button.Name = "HelpOnPathNodes_Button"
+        Me.HelpOnPathNodes_Button.Size = New System.Drawing.Size(29, 24)
+        Me.HelpOnPathNodes_Button.TabIndex = 4
+        Me.HelpOnPathNodes_Button.Text = "?"
+        Me.HelpOnPathNodes_Button.UseVisualStyleBackColor = True
         '
         'Exportt3dForm
         '
@@ -103,6 +103,6 @@ Partial Class Exportt3dForm
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
     Friend WithEvents Export_Button As System.Windows.Forms.Button
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents HelpOnPathNotes_Button As System.Windows.Forms.Button
-    Friend WithEvents CreatePathnotes_CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents HelpOnPathNodes_Button As System.Windows.Forms.Button
+    Friend WithEvents CreatePathNodes_CheckBox As System.Windows.Forms.CheckBox
 End Class

@@ -25,13 +25,13 @@ Public Class Exportt3dForm
         ' Cancelling the save dialog leaves FileName empty, so the export only runs when a file
         ' was picked.
         If File <> "poo" And File <> "" Then
-            Call Exportt3d.Export(File, CreatePathnotes_CheckBox.Checked)
+            Call Exportt3d.Export(File, CreatePathNodes_CheckBox.Checked)
         End If
         Me.Close()
         Main.Focus()
     End Sub
 
-    Private Sub HelpOnPathNotes_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpOnPathNotes_Button.Click
+    Private Sub HelpOnPathNodes_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpOnPathNodes_Button.Click
         MsgBox("Pathnodes form pathlines inside the map." + vbCr + _
         "By using these pathlines bots and other AI can find their way.", MsgBoxStyle.Information, "Information")
     End Sub

@@ -74,7 +74,7 @@ Public Class DialogTests
         Dim File As String = Path.Combine(Path.GetTempPath(), "export-dialog-test.t3d")
         IO.File.Delete(File)
         Form.ExportT3dMenuItem.PerformClick()
-        Forms.Forms.Exportt3dForm.CreatePathnotes_CheckBox.Checked = True
+        Forms.Forms.Exportt3dForm.CreatePathNodes_CheckBox.Checked = True
         AnswerSaveDialog(File)
         Forms.Forms.Exportt3dForm.Export_Button.PerformClick()
         Assert.True(Form.Enabled)

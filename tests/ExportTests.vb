@@ -1,12 +1,12 @@
 Imports System.IO
 
 Public Class ExportTests
-    Private Function ExportOf(ByVal CreatePathNotes As Boolean, ByVal ParamArray Pieces() As String) As String
+    Private Function ExportOf(ByVal CreatePathNodes As Boolean, ByVal ParamArray Pieces() As String) As String
         Dim Form As Main = Editor.Shown()
         Form._MAP_HALLWAYS.Clear()
         Form._MAP_HALLWAYS.AddRange(Pieces)
         Dim File As String = Path.Combine(Path.GetTempPath(), "export-test.t3d")
-        Exportt3d.Export(File, CreatePathNotes)
+        Exportt3d.Export(File, CreatePathNodes)
         Assert.True(Form.Enabled)
         Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(F) TypeOf F Is WaitBar)
         Return IO.File.ReadAllText(File)
