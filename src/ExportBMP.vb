@@ -10,7 +10,7 @@ Public Class ExportBMP
 
         If RadioButton1.Checked = True Then
             Dim Saver As New SaveFileDialog
-            Dim x As String = "poo"
+            Dim File As String
             Saver.Title = "UnrealED dungeon maker - Export dungeon bitmap image..."
             Saver.Filter = "Bitmap(*.bmp)|*.bmp"
             Saver.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
@@ -18,13 +18,13 @@ Public Class ExportBMP
             Saver.ShowDialog()
 
             ' A cancelled dialog leaves FileName empty, which the check below skips.
-            x = Saver.FileName
+            File = Saver.FileName
 
-            If x <> "poo" And x <> "" Then
+            If File <> "" Then
                 Try
                     ' The format is named: Save(path) alone would pick PNG for an image drawn in
                     ' memory, whatever the extension.
-                    Main.Viewport.Image.Save(x, Imaging.ImageFormat.Bmp)
+                    Main.Viewport.Image.Save(File, Imaging.ImageFormat.Bmp)
                 Catch ex As Exception
                     MsgBox("Unable to save the image!" & vbCr & ex.Message)
                 End Try

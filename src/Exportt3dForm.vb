@@ -12,7 +12,7 @@ Public Class Exportt3dForm
         Main.Select()
 
         Dim SaveFile_Dialog As New SaveFileDialog
-        Dim File As String = "poo"
+        Dim File As String
 
         SaveFile_Dialog.Title = "UnrealED dungeon maker - Export project as..."
         SaveFile_Dialog.Filter = "Unreal text(*.t3d)|*.t3d"
@@ -24,7 +24,7 @@ Public Class Exportt3dForm
 
         ' Cancelling the save dialog leaves FileName empty, so the export only runs when a file
         ' was picked.
-        If File <> "poo" And File <> "" Then
+        If File <> "" Then
             Call Exportt3d.Export(File, CreatePathNodes_CheckBox.Checked)
         End If
         Me.Close()
