@@ -64,32 +64,32 @@ Public Class _3D_View
         WaitBar.Show()
         Pic_Ac_Memory_GHX.Clear(Color.Black)
 
-        Dim Bitmap As Bitmap
+        Dim Tile As Bitmap
         ' A 32 x 32 scratch tile for the rotated pieces. RotateFlip changes it in place, so each
         ' branch clears and redraws it before rotating.
-        Dim Graphics As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        Bitmap = New Bitmap(32, 32, Graphics)
-        Graphics = Graphics.FromImage(Bitmap)
+        Dim TileGHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        Tile = New Bitmap(32, 32, TileGHX)
+        TileGHX = Graphics.FromImage(Tile)
 
         Dim x As Integer = 0
         Dim y As Integer = 0
 
-        Dim Index_count As Integer = Main._MAP_HALLWAYS.Count
-        Dim TemporaryInt As Integer = 0
+        Dim EntryCount As Integer = Main._MAP_HALLWAYS.Count
+        Dim DoneCount As Integer = 0
 
-        For Each Thingy As String In Main._MAP_HALLWAYS
+        For Each Entry As String In Main._MAP_HALLWAYS
             ' Each piece is drawn on a new tile, and turned on a clone of it: libgdiplus leaves a
             ' bitmap that has had a Graphics unflipped, and can free a rotated one twice.
-            Bitmap = New Bitmap(32, 32)
-            Graphics = Graphics.FromImage(Bitmap)
+            Tile = New Bitmap(32, 32)
+            TileGHX = Graphics.FromImage(Tile)
             Try
-                x = Split(Thingy, ":!:").GetValue(0)
-                y = Split(Thingy, ":!:").GetValue(1)
+                x = Split(Entry, ":!:").GetValue(0)
+                y = Split(Entry, ":!:").GetValue(1)
             Catch ex As Exception
                 ' An empty entry stops the drawing and empties the map's hallway list, and the
                 ' preview shows what was drawn before it. Any other entry whose x or y is not a
                 ' number is skipped.
-                If Thingy = "" Then
+                If Entry = "" Then
                     MsgBox("VERY bad map! Sorry but I cannot recover it from here :(", MsgBoxStyle.Critical)
                     Main._MAP_HALLWAYS.Clear()
                     Exit For
@@ -97,124 +97,124 @@ Public Class _3D_View
                 Continue For
             End Try
             ' An entry without a type is skipped too.
-            If Split(Thingy, ":!:").Length < 3 Then Continue For
-            If Split(Thingy, ":!:").GetValue(2).ToString = "Hallway" Then
+            If Split(Entry, ":!:").Length < 3 Then Continue For
+            If Split(Entry, ":!:").GetValue(2).ToString = "Hallway" Then
                 Pic_Ac_Memory_GHX.DrawImage(My.Resources._3D_Hallway, x, y, 32, 32)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Intersection" Then
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Intersection" Then
                 Pic_Ac_Memory_GHX.DrawImage(My.Resources._3D_Intersection, x, y, 32, 32)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Small Hallway H" Then
-                Graphics.Clear(Color.Black)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Small Hallway H" Then
+                TileGHX.Clear(Color.Black)
                 ' The narrow piece is 16 px wide, centred with 8 px on each side of the 32 px
                 ' tile. Rotate90 turns it horizontal.
-                Graphics.DrawImage(My.Resources._3D_SmallwayConnection, 8, 0, 16, 32)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Small Hallway V" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_SmallwayConnection, 8, 0, 16, 32)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Curve DR" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_Curve, 0, 0, 32, 32)
+                TileGHX.DrawImage(My.Resources._3D_SmallwayConnection, 8, 0, 16, 32)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.Rotate90FlipNone)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Small Hallway V" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_SmallwayConnection, 8, 0, 16, 32)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Curve DR" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_Curve, 0, 0, 32, 32)
                 ' Rotate180FlipX followed by FlipX is a plain 180 degree turn of the upper-left
                 ' curve.
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
-                Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Curve DL" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_Curve, 0, 0, 32, 32)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Curve UR" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_Curve, 0, 0, 32, 32)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Curve UL" Then
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.Rotate180FlipX)
+                Tile.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Curve DL" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_Curve, 0, 0, 32, 32)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.Rotate180FlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Curve UR" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_Curve, 0, 0, 32, 32)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Curve UL" Then
                 Pic_Ac_Memory_GHX.DrawImage(My.Resources._3D_Curve, x, y, 32, 32)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "HallToSmallWay L->R" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.Rotate270FlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "HallToSmallWay R->L" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "HallToSmallWay L->R" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.Rotate270FlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "HallToSmallWay R->L" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
                 ' Rotate270FlipX followed by FlipX is a plain 270 degree turn.
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.Rotate270FlipX)
-                Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "HallToSmallWay U->D" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "HallToSmallWay D->U" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Corner DR" Then
-                Graphics.Clear(Color.Black)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.Rotate270FlipX)
+                Tile.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "HallToSmallWay U->D" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.Rotate180FlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "HallToSmallWay D->U" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_SmallToHallwayConnection, 0, 0, 32, 32)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Corner DR" Then
+                TileGHX.Clear(Color.Black)
                 ' The corner piece fills the top-left 24 x 24 px, and the flips below move it to
                 ' the other corners.
-                Graphics.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
-                Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Corner DL" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.Rotate180FlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Corner UR" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Corner UL" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Intersection3 L-U-R" Then
-                Graphics.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.Rotate180FlipX)
+                Tile.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Corner DL" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.Rotate180FlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Corner UR" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Corner UL" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_CornerConnection, 0, 0, 24, 24)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Intersection3 L-U-R" Then
+                TileGHX.Clear(Color.Black)
                 ' The three-way piece fills the right 24 px columns of the tile.
-                Graphics.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
-                Bitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Intersection3 L-D-R" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Intersection3 U-L-D" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
-            ElseIf Split(Thingy, ":!:").GetValue(2).ToString = "Intersection3 U-R-D" Then
-                Graphics.Clear(Color.Black)
-                Graphics.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
-                Bitmap = Bitmap.Clone()
-                Bitmap.RotateFlip(RotateFlipType.RotateNoneFlipX)
-                Pic_Ac_Memory_GHX.DrawImage(Bitmap, x, y)
+                TileGHX.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                Tile.RotateFlip(RotateFlipType.Rotate90FlipNone)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Intersection3 L-D-R" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.Rotate90FlipNone)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Intersection3 U-L-D" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
+            ElseIf Split(Entry, ":!:").GetValue(2).ToString = "Intersection3 U-R-D" Then
+                TileGHX.Clear(Color.Black)
+                TileGHX.DrawImage(My.Resources._3D_Intersection3Connection, 8, 0, 24, 32)
+                Tile = Tile.Clone()
+                Tile.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                Pic_Ac_Memory_GHX.DrawImage(Tile, x, y)
             End If
-            TemporaryInt = TemporaryInt + 1
+            DoneCount = DoneCount + 1
             ' Progress is a rounded percentage, e.g. 1 of 3 entries gives 33. An empty list never
             ' enters the loop, so the count is never zero here.
-            WaitBar.ProgressBar.Value = CInt(TemporaryInt / Index_count * 100)
+            WaitBar.ProgressBar.Value = CInt(DoneCount / EntryCount * 100)
             WaitBar.Refresh()
             ' Pumping messages per entry keeps the progress bar and window repainting.
             My.Application.DoEvents()
