@@ -5,178 +5,178 @@ Public Class EditorResources
         ' The Graphics of a throwaway 32x32 bitmap only lends its resolution to the new bitmap.
         ' Drawing then goes through a Graphics made from the returned bitmap. Every icon builder
         ' here follows this pattern.
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateSelectionMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateSelectionMapEditorBox)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateSelectionMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateSelectionMapEditorBox)
         Dim NewPen As New Pen(Preferences.Pref_GridSelectionColor, 3)
         ' The 3-pixel pen is centred on the rectangle's edges, so part of each border falls
         ' outside the 32x32 bitmap.
-        NewBit.DrawRectangle(NewPen, New Rectangle(0, 0, 32, 32))
+        GHX.DrawRectangle(NewPen, New Rectangle(0, 0, 32, 32))
         Return CreateSelectionMapEditorBox
     End Function
     Public Shared Function CreateHallwayMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateHallwayMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateHallwayMapEditorBox)
-        NewBit.FillRectangle(Brushes.Blue, New RectangleF(0, 0, 32, 32))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateHallwayMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateHallwayMapEditorBox)
+        GHX.FillRectangle(Brushes.Blue, New RectangleF(0, 0, 32, 32))
         Return CreateHallwayMapEditorBox
     End Function
     Public Shared Function CreateIntersectionMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateIntersectionMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateIntersectionMapEditorBox)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateIntersectionMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateIntersectionMapEditorBox)
         ' Two 16-pixel bands through the middle of the tile form a plus.
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 32, 16))
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 32))
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 32, 16))
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 32))
         Return CreateIntersectionMapEditorBox
     End Function
     Public Shared Function CreateSmallHallway_HMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateSmallHallway_HMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateSmallHallway_HMapEditorBox)
-        NewBit.FillRectangle(Brushes.DarkViolet, New RectangleF(0, 8, 32, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateSmallHallway_HMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateSmallHallway_HMapEditorBox)
+        GHX.FillRectangle(Brushes.DarkViolet, New RectangleF(0, 8, 32, 16))
         Return CreateSmallHallway_HMapEditorBox
     End Function
     Public Shared Function CreateSmallHallway_VMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateSmallHallway_VMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateSmallHallway_VMapEditorBox)
-        NewBit.FillRectangle(Brushes.DarkViolet, New RectangleF(8, 0, 16, 32))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateSmallHallway_VMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateSmallHallway_VMapEditorBox)
+        GHX.FillRectangle(Brushes.DarkViolet, New RectangleF(8, 0, 16, 32))
         Return CreateSmallHallway_VMapEditorBox
     End Function
     Public Shared Function CreateCurve_ULMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateCurve_ULMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateCurve_ULMapEditorBox)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCurve_ULMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateCurve_ULMapEditorBox)
         ' The box is centred at (-2, -2) with radius 34. GDI+ angles run clockwise, so the 0-to-90
         ' slice is a quarter disc anchored at the tile's top-left corner.
-        NewBit.FillPie(Brushes.Green, New Rectangle(-36, -36, 32 * 2 + 4, 32 * 2 + 4), 0, 90)
+        GHX.FillPie(Brushes.Green, New Rectangle(-36, -36, 32 * 2 + 4, 32 * 2 + 4), 0, 90)
         Return CreateCurve_ULMapEditorBox
     End Function
     Public Shared Function CreateCurve_DRMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateCurve_DRMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateCurve_DRMapEditorBox)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCurve_DRMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateCurve_DRMapEditorBox)
         ' The centre is (34, 31.5). Sweeping from -90 to -180 fills the quarter ellipse anchored
         ' just past the bottom-right corner.
-        NewBit.FillPie(Brushes.Green, New Rectangle(0, -1, 32 * 2 + 4, 32 * 2 + 1), -90, -90)
+        GHX.FillPie(Brushes.Green, New Rectangle(0, -1, 32 * 2 + 4, 32 * 2 + 1), -90, -90)
         Return CreateCurve_DRMapEditorBox
     End Function
     Public Shared Function CreateCurve_DLMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateCurve_DLMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateCurve_DLMapEditorBox)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCurve_DLMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateCurve_DLMapEditorBox)
         ' The centre is (-2, 31.5). Sweeping from -90 to 0 fills the quarter ellipse anchored near
         ' the bottom-left corner.
-        NewBit.FillPie(Brushes.Green, New Rectangle(-36, -1, 32 * 2 + 4, 32 * 2 + 1), -90, +90)
+        GHX.FillPie(Brushes.Green, New Rectangle(-36, -1, 32 * 2 + 4, 32 * 2 + 1), -90, +90)
         Return CreateCurve_DLMapEditorBox
     End Function
     Public Shared Function CreateCurve_URMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateCurve_URMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateCurve_URMapEditorBox)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCurve_URMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateCurve_URMapEditorBox)
         ' The centre is (32, 0) with radius 32, so the 90-to-180 slice is the quarter disc
         ' anchored at the top-right corner.
-        NewBit.FillPie(Brushes.Green, New Rectangle(0, -32, 32 * 2, 32 * 2), 90, 90)
+        GHX.FillPie(Brushes.Green, New Rectangle(0, -32, 32 * 2, 32 * 2), 90, 90)
         Return CreateCurve_URMapEditorBox
     End Function
     Public Shared Function CreateHallToSmallWay_LRMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateHallToSmallWay_LRMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateHallToSmallWay_LRMapEditorBox)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateHallToSmallWay_LRMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateHallToSmallWay_LRMapEditorBox)
         ' The full-width hall fills the left half and narrows to the small way on the right.
-        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 0, 16, 32))
-        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(16, 8, 16, 16))
+        GHX.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 0, 16, 32))
+        GHX.FillRectangle(Brushes.MediumBlue, New RectangleF(16, 8, 16, 16))
         Return CreateHallToSmallWay_LRMapEditorBox
     End Function
     Public Shared Function CreateHallToSmallWay_RLMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateHallToSmallWay_RLMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateHallToSmallWay_RLMapEditorBox)
-        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(16, 0, 16, 32))
-        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 8, 16, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateHallToSmallWay_RLMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateHallToSmallWay_RLMapEditorBox)
+        GHX.FillRectangle(Brushes.MediumBlue, New RectangleF(16, 0, 16, 32))
+        GHX.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 8, 16, 16))
         Return CreateHallToSmallWay_RLMapEditorBox
     End Function
     Public Shared Function CreateHallToSmallWay_UDMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateHallToSmallWay_UDMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateHallToSmallWay_UDMapEditorBox)
-        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 0, 32, 16))
-        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(8, 16, 16, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateHallToSmallWay_UDMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateHallToSmallWay_UDMapEditorBox)
+        GHX.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 0, 32, 16))
+        GHX.FillRectangle(Brushes.MediumBlue, New RectangleF(8, 16, 16, 16))
         Return CreateHallToSmallWay_UDMapEditorBox
     End Function
     Public Shared Function CreateHallToSmallWay_DUMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateHallToSmallWay_DUMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateHallToSmallWay_DUMapEditorBox)
-        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 16, 32, 16))
-        NewBit.FillRectangle(Brushes.MediumBlue, New RectangleF(8, 0, 16, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateHallToSmallWay_DUMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateHallToSmallWay_DUMapEditorBox)
+        GHX.FillRectangle(Brushes.MediumBlue, New RectangleF(0, 16, 32, 16))
+        GHX.FillRectangle(Brushes.MediumBlue, New RectangleF(8, 0, 16, 16))
         Return CreateHallToSmallWay_DUMapEditorBox
     End Function
     Public Shared Function CreateCorner_DRMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateCorner_DRMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateCorner_DRMapEditorBox)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCorner_DRMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateCorner_DRMapEditorBox)
         ' Two 16-pixel arms meet in the middle of the tile and run out to the two named sides.
-        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 16, 24))
-        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 24, 16))
+        GHX.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 16, 24))
+        GHX.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 24, 16))
         Return CreateCorner_DRMapEditorBox
     End Function
     Public Shared Function CreateCorner_DLMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateCorner_DLMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateCorner_DLMapEditorBox)
-        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 16, 24))
-        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(0, 8, 24, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCorner_DLMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateCorner_DLMapEditorBox)
+        GHX.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 16, 24))
+        GHX.FillRectangle(Brushes.DarkOrange, New RectangleF(0, 8, 24, 16))
         Return CreateCorner_DLMapEditorBox
     End Function
     Public Shared Function CreateCorner_URMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateCorner_URMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateCorner_URMapEditorBox)
-        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 0, 16, 24))
-        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 24, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCorner_URMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateCorner_URMapEditorBox)
+        GHX.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 0, 16, 24))
+        GHX.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 8, 24, 16))
         Return CreateCorner_URMapEditorBox
     End Function
     Public Shared Function CreateCorner_ULMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateCorner_ULMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateCorner_ULMapEditorBox)
-        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 0, 16, 24))
-        NewBit.FillRectangle(Brushes.DarkOrange, New RectangleF(0, 8, 24, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateCorner_ULMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateCorner_ULMapEditorBox)
+        GHX.FillRectangle(Brushes.DarkOrange, New RectangleF(8, 0, 16, 24))
+        GHX.FillRectangle(Brushes.DarkOrange, New RectangleF(0, 8, 24, 16))
         Return CreateCorner_ULMapEditorBox
     End Function
     Public Shared Function CreateIntersection3_LURMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateIntersection3_LURMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateIntersection3_LURMapEditorBox)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateIntersection3_LURMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateIntersection3_LURMapEditorBox)
         ' A full band through the middle and one arm out to the third named side.
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 32, 16))
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 16))
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 32, 16))
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 16))
         Return CreateIntersection3_LURMapEditorBox
     End Function
     Public Shared Function CreateIntersection3_LDRMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateIntersection3_LDRMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateIntersection3_LDRMapEditorBox)
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 32, 16))
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(8, 16, 16, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateIntersection3_LDRMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateIntersection3_LDRMapEditorBox)
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 32, 16))
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(8, 16, 16, 16))
         Return CreateIntersection3_LDRMapEditorBox
     End Function
     Public Shared Function CreateIntersection3_ULDMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateIntersection3_ULDMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateIntersection3_ULDMapEditorBox)
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 32))
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 16, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateIntersection3_ULDMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateIntersection3_ULDMapEditorBox)
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 32))
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(0, 8, 16, 16))
         Return CreateIntersection3_ULDMapEditorBox
     End Function
     Public Shared Function CreateIntersection3_URDMapEditorBox() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateIntersection3_URDMapEditorBox = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateIntersection3_URDMapEditorBox)
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 32))
-        NewBit.FillRectangle(Brushes.Violet, New RectangleF(16, 8, 16, 16))
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateIntersection3_URDMapEditorBox = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateIntersection3_URDMapEditorBox)
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(8, 0, 16, 32))
+        GHX.FillRectangle(Brushes.Violet, New RectangleF(16, 8, 16, 16))
         Return CreateIntersection3_URDMapEditorBox
     End Function
     Public Shared Function MouseToViewportPos(ByVal MousePos As Point) As PointF
@@ -207,26 +207,26 @@ Public Class EditorResources
     Public Shared Function DrawGrid(ByVal DrawID As Boolean)
         Dim GridBitmap As Bitmap
         Dim Scratch As New Bitmap(Main.MapWidth * 32, Main.MapHeight * 32)
-        Dim NewBit As Graphics = Graphics.FromImage(Scratch)
-        GridBitmap = New Bitmap(Main.MapWidth * 32, Main.MapHeight * 32, NewBit)
-        NewBit.Dispose()
+        Dim GHX As Graphics = Graphics.FromImage(Scratch)
+        GridBitmap = New Bitmap(Main.MapWidth * 32, Main.MapHeight * 32, GHX)
+        GHX.Dispose()
         Scratch.Dispose()
-        NewBit = Graphics.FromImage(GridBitmap)
+        GHX = Graphics.FromImage(GridBitmap)
         Dim X As Integer = 0
         Dim Y As Integer = 0
         Dim GridPen As New Pen(Preferences.Pref_GridForegroundColor, 2)
         Dim GRID_POS As Point
-        ' Y counts columns here and X counts rows. Lines are drawn only on each cell's left and
-        ' top edge, so the right and bottom map borders get none.
-        While Y < Main.MapWidth
-            GRID_POS.X = Y * 32
-            NewBit.DrawLine(GridPen, GRID_POS.X, 0, GRID_POS.X, Main.MapHeight * 32)
-            Y += 1
-        End While
-        While X < Main.MapHeight
-            GRID_POS.Y = X * 32
-            NewBit.DrawLine(GridPen, 0, GRID_POS.Y, Main.MapWidth * 32, GRID_POS.Y)
+        ' X counts columns and Y counts rows. Lines are drawn only on each cell's left and top
+        ' edge, so the right and bottom map borders get none.
+        While X < Main.MapWidth
+            GRID_POS.X = X * 32
+            GHX.DrawLine(GridPen, GRID_POS.X, 0, GRID_POS.X, Main.MapHeight * 32)
             X += 1
+        End While
+        While Y < Main.MapHeight
+            GRID_POS.Y = Y * 32
+            GHX.DrawLine(GridPen, 0, GRID_POS.Y, Main.MapWidth * 32, GRID_POS.Y)
+            Y += 1
         End While
         If DrawID Then
             X = 0
@@ -239,9 +239,9 @@ Public Class EditorResources
                     ' Three-digit indexes get the smaller font so the label fits inside 32 pixels.
                     If X > 99 Or Y > 99 Then
                         ' The label reads row:column.
-                        NewBit.DrawString("" & Y.ToString & ":" & X.ToString, SmallFont, Brushes.Blue, X * 32, Y * 32)
+                        GHX.DrawString("" & Y.ToString & ":" & X.ToString, SmallFont, Brushes.Blue, X * 32, Y * 32)
                     Else
-                        NewBit.DrawString("" & Y.ToString & ":" & X.ToString, IDFont, Brushes.Blue, X * 32, Y * 32)
+                        GHX.DrawString("" & Y.ToString & ":" & X.ToString, IDFont, Brushes.Blue, X * 32, Y * 32)
                     End If
                     Y += 1
                 End While
@@ -252,14 +252,14 @@ Public Class EditorResources
             IDFont.Dispose()
         End If
         GridPen.Dispose()
-        NewBit.Dispose()
+        GHX.Dispose()
         Return GridBitmap
     End Function
     Public Shared Function CreateGridNRicon() As Bitmap
-        Dim NewBit As Graphics = Graphics.FromImage(New Bitmap(32, 32))
-        CreateGridNRicon = New Bitmap(32, 32, NewBit)
-        NewBit = Graphics.FromImage(CreateGridNRicon)
-        NewBit.DrawString("NR", New Font("Arial", 15, FontStyle.Regular), Brushes.Blue, 0, 5)
+        Dim GHX As Graphics = Graphics.FromImage(New Bitmap(32, 32))
+        CreateGridNRicon = New Bitmap(32, 32, GHX)
+        GHX = Graphics.FromImage(CreateGridNRicon)
+        GHX.DrawString("NR", New Font("Arial", 15, FontStyle.Regular), Brushes.Blue, 0, 5)
         Return CreateGridNRicon
     End Function
     ''' <summary>
