@@ -1,5 +1,5 @@
 Imports System.IO
-Imports Forms = UnrealED_dungeon_maker.My.MyProject
+Imports Program = UnrealED_dungeon_maker.My.MyProject
 
 ''' <summary>
 ''' Each dialog is opened from Main's menu, as the user opens it, and driven through its own buttons.
@@ -15,25 +15,25 @@ Public Class DialogTests
         Form.MyMap_Song = "song"
 
         Form.NewMapMenuItem.PerformClick()
-        Forms.Forms.NewMap.Radio_ClearAllActors.Checked = True
-        Forms.Forms.NewMap.ClearButton.PerformClick()
+        Program.Forms.NewMap.Radio_ClearAllActors.Checked = True
+        Program.Forms.NewMap.ClearButton.PerformClick()
         Assert.Empty(Form.AllAPoints)
         Assert.Single(Form._MAP_HALLWAYS)
         Assert.Equal("song", Form.MyMap_Song)
 
         Form.NewMapMenuItem.PerformClick()
-        Forms.Forms.NewMap.Radio_ClearMapSettings.Checked = True
-        Forms.Forms.NewMap.ClearButton.PerformClick()
+        Program.Forms.NewMap.Radio_ClearMapSettings.Checked = True
+        Program.Forms.NewMap.ClearButton.PerformClick()
         Assert.Equal(Main.LayerSettings.One, Form.MyMap_LayerSetting)
         Assert.Equal("", Form.MyMap_Song)
         Assert.Single(Form._MAP_HALLWAYS)
 
         Form.NewMapMenuItem.PerformClick()
-        Forms.Forms.NewMap.Radio_ClearEntireMap.Checked = True
-        Forms.Forms.NewMap.ClearButton.PerformClick()
+        Program.Forms.NewMap.Radio_ClearEntireMap.Checked = True
+        Program.Forms.NewMap.ClearButton.PerformClick()
         Assert.Empty(Form._MAP_HALLWAYS)
         Assert.Equal(Form.GUI_Title, Form.Text)
-        Assert.False(Forms.Forms.NewMap.Visible)
+        Assert.False(Program.Forms.NewMap.Visible)
         Assert.Equal(Preferences.Pref_GridBackgroundColor.ToArgb(), CType(Form.Viewport.Image, Bitmap).GetPixel(80, 50).ToArgb())
     End Sub
 
@@ -42,11 +42,11 @@ Public Class DialogTests
         Dim Form As Main = Editor.Shown()
         Form.ExportT3dMenuItem.PerformClick()
         Assert.False(Form.Enabled)
-        Forms.Forms.Exportt3dForm.Cancel_Button.PerformClick()
+        Program.Forms.Exportt3dForm.Cancel_Button.PerformClick()
         Assert.True(Form.Enabled)
 
         Form.ExportT3dMenuItem.PerformClick()
-        Forms.Forms.Exportt3dForm.Close()
+        Program.Forms.Exportt3dForm.Close()
         Assert.True(Form.Enabled)
     End Sub
 
@@ -56,10 +56,10 @@ Public Class DialogTests
         Dim File As String = Path.Combine(Path.GetTempPath(), "export-test.bmp")
         IO.File.Delete(File)
         Form.ExportBMPMenuItem.PerformClick()
-        Forms.Forms.ExportBMP.RadioButton1.Checked = True
+        Program.Forms.ExportBMP.RadioButton1.Checked = True
         AnswerSaveDialog(File)
-        Forms.Forms.ExportBMP.SaveButton.PerformClick()
-        Assert.False(Forms.Forms.ExportBMP.Visible)
+        Program.Forms.ExportBMP.SaveButton.PerformClick()
+        Assert.False(Program.Forms.ExportBMP.Visible)
         Using Saved As New Bitmap(File)
             Assert.Equal(Form.Viewport.Image.Size, Saved.Size)
             Assert.Equal(Imaging.ImageFormat.Bmp, Saved.RawFormat)
@@ -74,9 +74,9 @@ Public Class DialogTests
         Dim File As String = Path.Combine(Path.GetTempPath(), "export-dialog-test.t3d")
         IO.File.Delete(File)
         Form.ExportT3dMenuItem.PerformClick()
-        Forms.Forms.Exportt3dForm.CreatePathNodes_CheckBox.Checked = True
+        Program.Forms.Exportt3dForm.CreatePathNodes_CheckBox.Checked = True
         AnswerSaveDialog(File)
-        Forms.Forms.Exportt3dForm.Export_Button.PerformClick()
+        Program.Forms.Exportt3dForm.Export_Button.PerformClick()
         Assert.True(Form.Enabled)
         Assert.Contains("Begin Actor Class=PathNode Name=PathNode0", IO.File.ReadAllText(File))
         Form._MAP_HALLWAYS.Clear()
@@ -88,8 +88,8 @@ Public Class DialogTests
         Form._MAP_HALLWAYS.Clear()
         Form._MAP_HALLWAYS.AddRange({"0:!:0:!:Hallway", "32:!:0:!:Small Hallway V", "64:!:0:!:Small Hallway H", "96:!:0:!:Corner DR", "x:!:0:!:Hallway", "0:!:32"})
         Form.View3DMenuItem.PerformClick()
-        Dim View As Bitmap = CType(Forms.Forms._3D_View.Viewport.Image, Bitmap)
-        Forms.Forms._3D_View.Close()
+        Dim View As Bitmap = CType(Program.Forms._3D_View.Viewport.Image, Bitmap)
+        Program.Forms._3D_View.Close()
         Dim Piece As Integer = UnrealED_dungeon_maker.My.Resources.Resources._3D_Hallway.GetPixel(0, 0).ToArgb()
         Assert.Equal(New Size(Form.MapWidth * 32, Form.MapHeight * 32), View.Size)
         Assert.Equal(Piece, View.GetPixel(2, 2).ToArgb())
@@ -106,25 +106,25 @@ Public Class DialogTests
     Public Sub LayerSettingSetsTheMapsLayerSetting()
         Dim Form As Main = Editor.Shown()
         Form.LayerSettingsMenuItem.PerformClick()
-        Forms.Forms.LayerSetting.MergeHeightSkipLayerForNewFloorRadio.Checked = True
-        Forms.Forms.LayerSetting.UseSettingForMapB.PerformClick()
+        Program.Forms.LayerSetting.MergeHeightSkipLayerForNewFloorRadio.Checked = True
+        Program.Forms.LayerSetting.UseSettingForMapB.PerformClick()
         Assert.Equal(Main.LayerSettings.SkipOne, Form.MyMap_LayerSetting)
-        Forms.Forms.LayerSetting.EveryLayerNewFloorRadio.Checked = True
-        Forms.Forms.LayerSetting.UseSettingForMapB.PerformClick()
+        Program.Forms.LayerSetting.EveryLayerNewFloorRadio.Checked = True
+        Program.Forms.LayerSetting.UseSettingForMapB.PerformClick()
         Assert.Equal(Main.LayerSettings.One, Form.MyMap_LayerSetting)
-        Forms.Forms.LayerSetting.CancelB.PerformClick()
+        Program.Forms.LayerSetting.CancelB.PerformClick()
     End Sub
 
     <Fact>
     Public Sub ThePluginListShowsTheOtherProgramsAndTheirInformation()
-        Dim Folder As String = Forms.Application.Info.DirectoryPath
+        Dim Folder As String = Program.Application.Info.DirectoryPath
         File.WriteAllText(Path.Combine(Folder, "TestPlugin.exe"), "")
         File.WriteAllText(Path.Combine(Folder, "TestPlugin.txt"), "Sam Example||Draws more rooms")
         File.WriteAllText(Path.Combine(Folder, "OtherPlugin.exe"), "")
         Try
             Dim Form As Main = Editor.Shown()
             Form.ExternalPluginsMenuItem.PerformClick()
-            Dim Plugins As ExternalPlugins = Forms.Forms.ExternalPlugins
+            Dim Plugins As ExternalPlugins = Program.Forms.ExternalPlugins
             ' With no plugin chosen yet, "Run plugin" leaves the editor open.
             Plugins.Button2.PerformClick()
             Assert.True(Form.Visible And Plugins.Visible)

@@ -1,8 +1,8 @@
 Imports System.IO
-Imports Forms = UnrealED_dungeon_maker.My.MyProject
+Imports Program = UnrealED_dungeon_maker.My.MyProject
 
 Public Class PreferencesTests
-    Private ReadOnly Settings As String = Path.Combine(Forms.Application.Info.DirectoryPath, "settings")
+    Private ReadOnly Settings As String = Path.Combine(Program.Application.Info.DirectoryPath, "settings")
 
     Private Sub Restore()
         Preferences.Pref_GridBackgroundColor = Color.Gray
@@ -25,7 +25,7 @@ Public Class PreferencesTests
             Dim Form As Main = Editor.Shown()
             Form._MAP_HALLWAYS.Clear()
             Form.PreferencesMenuItem.PerformClick()
-            Dim Dialog As Preferences = Forms.Forms.Preferences
+            Dim Dialog As Preferences = Program.Forms.Preferences
             Dialog.BCOTG_preview.BackColor = Color.Navy
             Dialog.FCOTG_preview.BackColor = Color.Yellow
             Dialog.SCOTG_preview.BackColor = Color.Red
